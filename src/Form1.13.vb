@@ -248,10 +248,10 @@ Partial Public Class Form1
                         dgRozvrh = RozvrhZini(LCase(Mid(strnaz, 1, 2)))
                         zini = PredvoľbaZini(LCase(Mid(strnaz, 4, 3)))
                         časzini = LCase(Mid(strnaz, 8, 5))
-                        povoleniezini = Me.PovolenieZini(LCase(Mid(strnaz, 14, 2)))
+                        povoleniezini = Module2.PovolenieZini(LCase(Mid(strnaz, 14, 2)))
                         akciazini = VýstupZini(LCase(Mid(strnaz, 17, 3)))
-                        riadok2 = Me.AkciaZini(LCase(Mid(strnaz, 21, 5)))
-                        dnizini = Me.DniZini(LCase(Mid(strnaz, 27, 7)))
+                        riadok2 = Module2.AkciaZini(LCase(Mid(strnaz, 21, 5)))
+                        dnizini = Module2.DniZini(LCase(Mid(strnaz, 27, 7)))
 
                         strpresto = LCase(Mid(strnaz, 5, 2))
 

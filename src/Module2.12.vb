@@ -95,4 +95,39 @@ Partial Module Module2
         End If
     End Sub
 
+    ''' <summary>
+    ''' Clears every row that holds a selected cell, keeping column 0 and the rows themselves: a
+    ''' schedule row as PridanieRiadku leaves a new one (PAU, PX1, PX2 as Vytvoriť nový fills them),
+    ''' a block row as VyčistenieBlokov and a sequence row as vyčistiťsekvencie.
+    ''' </summary>
+    Sub čistenieriadku(ByVal rozvrh)
+        Dim riadky As New List(Of Integer)
+        For Each bunka In rozvrh.SelectedCells
+            If Not riadky.Contains(bunka.RowIndex) Then riadky.Add(bunka.RowIndex)
+        Next
+        For Each r In riadky
+            For stl As Integer = 1 To rozvrh.ColumnCount - 1
+                If rozvrh Is Form1.dgBloky Then
+                    If stl < 4 Then rozvrh.item(stl, r).value = "" Else rozvrh.item(stl, r).value = "0"
+                ElseIf rozvrh Is Form1.dgSekv Then
+                    If stl < 3 Then rozvrh.item(stl, r).value = "--" Else rozvrh.item(stl, r).value = "0"
+                Else
+                    rozvrh.item(stl, r).value = Nothing
+                End If
+            Next
+            If rozvrh.ColumnCount = 7 Then
+                Select Case rozvrh.item(0, r).value
+                    Case "PAU", "PX1", "PX2"
+                        rozvrh.item(2, r).value = "R1  (relé 1)"
+                        rozvrh.item(3, r).value = "zapni (sec)"
+                        rozvrh.item(4, r).value = "00"
+                        rozvrh.item(5, r).value = False
+                        If rozvrh.item(0, r).value = "PAU" Then rozvrh.item(1, r).value = "" : rozvrh.item(6, r).value = "-------"
+                    Case Else
+                        rozvrh.item(6, r).value = "-------"
+                End Select
+            End If
+        Next
+    End Sub
+
 End Module

@@ -86,5 +86,58 @@ Partial Module Module2
         rozvrh.currentcell.selected = False
     End Sub
 
+    ''' <summary>
+    ''' Mirror of PresuňHore: moves the selected block one row down, never below the row above PAU.
+    ''' </summary>
+    Public Sub presuňDolu(ByVal rozvrh)
+        Dim i As Integer
+        Dim riadok As String
+        Dim pocet As Integer = rozvrh.selectedrows.count
+        Dim x As Integer = 0
+        Dim zamok As Integer = 0
+        Application.DoEvents()
+        Dim buffer(0 To pocet) As DataGridViewRow
+
+        For i = 0 To rozvrh.rows.count - 1
+            If rozvrh.rows(i).Selected Then Exit For
+        Next
+        x = i
+        If pocet <> 0 Then
+            If rozvrh.rows(rozvrh.rows.count - 1).selected Or rozvrh.rows(rozvrh.rows.count - 2).selected Or rozvrh.rows(rozvrh.rows.count - 3).selected Then
+                Form1.Tstatus1.Text = "Riadky PAU, PX1 a PX2 nie je možné presúvať."
+
+            ElseIf x + pocet < rozvrh.rows.count - 3 Then
+                ' The block's last row must stay above PAU; at the lower end nothing moves.
+                For i = x To x + pocet - 1
+                    buffer(zamok) = rozvrh.rows(i)
+                    zamok += 1
+                Next
+                For i = x + pocet - 1 To x Step -1
+                    rozvrh.Rows.RemoveAt(i)
+                Next
+
+                For i = pocet - 1 To 0 Step -1
+                    rozvrh.rows.insert(x + 1, buffer(i))
+                Next
+                For i = 1 To pocet
+                    rozvrh.rows(x + i).selected = True
+                Next
+            End If
+        End If
+
+        For j = 0 To rozvrh.rows.count - 3
+            If Len(CStr(j + 1)) = 1 Then
+                riadok = "0" & CStr(j + 1)
+            Else
+                riadok = j + 1
+            End If
+
+            rozvrh.item(0, j).value = riadok
+        Next
+        rozvrh.item(0, rozvrh.rows.count - 3).value = "PAU"
+        rozvrh.item(0, rozvrh.rows.count - 2).value = "PX1"
+        rozvrh.item(0, rozvrh.rows.count - 1).value = "PX2"
+        rozvrh.currentcell.selected = False
+    End Sub
 
 End Module
