@@ -9,7 +9,7 @@ Partial Public Class Form1
     ''' Saves the connection and speed settings as one fixed-width line when the window closes, then
     ''' optionally starts a new instance.
     ''' </summary>
-    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' The trailing spaces give the field positions below room to exist, since a Mid assignment
         ' fails when its start is past the end of the string.
         Dim k As String = com + "                                                          "
