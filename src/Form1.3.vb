@@ -69,6 +69,7 @@ Partial Public Class Form1
         com = "COM8"
         Ip = "000.000.000.000"
         port = "1000"
+        TypÚstredne = "D201"
 
         ' The settings file is looked up in the current working directory, not the executable's
         ' folder. If it is missing or unreadable, the Catch keeps the defaults set above.

@@ -37,20 +37,17 @@ Public Class Form2
             port = Trim(tbPort.Text)
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
+            ' Ako GToolStripMenuItem_Click: nové nastavenia platia po novom spustení programu. Hlavné
+            ' okno sa zatvorí až po návrate z tohto modálneho dialógu.
+            Restart = True
+            Dim hlavné As Form1 = Form1
+            hlavné.BeginInvoke(New MethodInvoker(AddressOf hlavné.Close))
         End If
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
-    End Sub
-
-    Private Sub Form2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        ' Ako GToolStripMenuItem_Click: nové nastavenia platia po novom spustení programu.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
-            Restart = True
-            Form1.Close()
-        End If
     End Sub
 
 End Class

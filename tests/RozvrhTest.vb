@@ -1,0 +1,145 @@
+Imports System.IO
+Imports MonTime
+
+''' <summary>Úpravy rozvrhov, blokov a sekvencií bez jednotky a ich .ini súbory.</summary>
+<TestFixture>
+Public Class RozvrhTest
+    Inherits Okno
+
+    <SetUp>
+    Public Sub NovýRozvrh1()
+        F.Tab.SelectedTab = F.tpR1
+        F.VytvoriťNovýToolStripMenuItem.PerformClick()
+    End Sub
+
+    <Test>
+    Public Sub VytvoriťNovýNaplníViditeľnýRozvrh()
+        F.Tab.SelectedTab = F.tpR3
+        F.VytvoriťNovýToolStripMenuItem.PerformClick()
+        Assert.AreEqual({"01", "02", "03", "04", "PAU", "PX1", "PX2"}, Stĺpec(F.dgR3, 0))
+        Assert.AreEqual("R1  (relé 1)", F.dgR3(2, 4).Value)
+        Assert.AreEqual(0, F.dgR2.RowCount)
+        Assert.AreEqual("Nový - neuložený.", F.Tstatus1.Text)
+    End Sub
+
+    <Test>
+    Public Sub PredvolenéBlokyASekvencie()
+        F.BlokyDefToolStripMenuItem9.PerformClick()
+        F.SekvencieDefToolStripMenuItem10.PerformClick()
+        Assert.AreEqual({"0", "min", "01 (prvá)", "0"}, {F.dgBloky(1, 8).Value, F.dgBloky(2, 8).Value, F.dgBloky(3, 8).Value, F.dgBloky(4, 8).Value})
+        Assert.AreEqual({"--", "--", "0"}, {F.dgSekv(1, 3).Value, F.dgSekv(2, 3).Value, F.dgSekv(3, 3).Value})
+    End Sub
+
+    Private Sub VyplňRiadok1()
+        ' Očíslované riadky musia byť pred uložením úplné: prázdne 02-04 sa odoberú.
+        Vyber(F.dgR1, 1, 2, 3)
+        F.tsOdobraťRIadok.PerformClick()
+        F.BlokyDefToolStripMenuItem9.PerformClick()
+        F.SekvencieDefToolStripMenuItem10.PerformClick()
+        F.dgBloky(1, 2).Value = "25" : F.dgBloky(2, 2).Value = "sec" : F.dgBloky(4, 2).Value = "-7"
+        F.dgSekv(1, 1).Value = "3. blok (B3)" : F.dgSekv(2, 1).Value = "12. stopa"
+        F.dgR1(1, 0).Value = "07:30" : F.dgR1(2, 0).Value = "R2  (relé 2)" : F.dgR1(3, 0).Value = "zapni (min)"
+        F.dgR1(4, 0).Value = "05" : F.dgR1(5, 0).Value = True : F.dgR1(6, 0).Value = "1-3-5--"
+    End Sub
+
+    Private Sub OverRiadok1()
+        Assert.AreEqual({"01", "07:30", "R2  (relé 2)", "zapni (min)", "05", "True", "1-3-5--"},
+                        {F.dgR1(0, 0).Value, F.dgR1(1, 0).Value, F.dgR1(2, 0).Value, F.dgR1(3, 0).Value, F.dgR1(4, 0).Value, CStr(F.dgR1(5, 0).Value), F.dgR1(6, 0).Value})
+        Assert.AreEqual({"25", "sec", "-7"}, {F.dgBloky(1, 2).Value, F.dgBloky(2, 2).Value, F.dgBloky(4, 2).Value})
+        Assert.AreEqual({"3. blok (B3)", "12. stopa"}, {F.dgSekv(1, 1).Value, F.dgSekv(2, 1).Value})
+    End Sub
+
+    <Test>
+    Public Sub UloženýIniSaNačítaSpäť()
+        Dim súbor = Path.Combine(Priečinok, "rozvrh.ini")
+        VyplňRiadok1()
+        F.SaveFileDialog1.FileName = súbor
+        CezSúborovýDialóg(AddressOf F.UložiťiniSúborToolStripMenuItem.PerformClick)
+        F.VytvoriťNovýToolStripMenuItem.PerformClick()
+        F.OpenFileDialog1.FileName = súbor
+        CezSúborovýDialóg(AddressOf F.NačítaťiniSúborToolStripMenuItem1.PerformClick)
+        OverRiadok1()
+    End Sub
+
+    <Test>
+    Public Sub IniZKontextovéhoMenuSaNačítaSpäťCezHlavnéMenu()
+        Dim súbor = Path.Combine(Priečinok, "rozvrh2.ini")
+        VyplňRiadok1()
+        F.SaveFileDialog1.FileName = súbor
+        CezSúborovýDialóg(AddressOf F.UložiťiniSúborToolStripMenuItem1.PerformClick)
+        F.VytvoriťNovýToolStripMenuItem.PerformClick()
+        F.OpenFileDialog1.FileName = súbor
+        CezSúborovýDialóg(AddressOf F.NačítaťiniSúborToolStripMenuItem.PerformClick)
+        OverRiadok1()
+    End Sub
+
+    <Test>
+    Public Sub PridaťAOdobraťRiadok()
+        Vyber(F.dgR1, 1)
+        F.tsPridaťRiadok.PerformClick()
+        Assert.AreEqual({"01", "02", "03", "04", "05", "PAU", "PX1", "PX2"}, Stĺpec(F.dgR1, 0))
+        Vyber(F.dgR1, 0)
+        F.tsOdobraťRIadok.PerformClick()
+        Vyber(F.dgR1, 5)
+        F.tsOdobraťRIadok.PerformClick()
+        Assert.AreEqual({"01", "02", "03", "04", "PAU", "PX1", "PX2"}, Stĺpec(F.dgR1, 0))
+    End Sub
+
+    <Test>
+    Public Sub KópiaRiadku()
+        F.dgR1(1, 2).Value = "08:15"
+        Vyber(F.dgR1, 2)
+        F.VložiťKópiuRiadkuToolStripMenuItem.PerformClick()
+        Assert.AreEqual({"", "", "08:15", "08:15", "", "", "", ""}, Stĺpec(F.dgR1, 1))
+        Assert.AreEqual("05", F.dgR1(0, 4).Value)
+    End Sub
+
+    Private Sub Stlač(ByVal tlačidlo As Button)
+        Dim udalosť As New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tlačidlo, {udalosť})
+                           End Sub
+        t.Start()
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tlačidlo, {udalosť})
+    End Sub
+
+    <Test>
+    Public Sub PresunRiadkovDoluAHore()
+        F.dgR1(1, 1).Value = "01:00" : F.dgR1(1, 2).Value = "02:00"
+        Vyber(F.dgR1, 1, 2)
+        Stlač(F.cbDolu)
+        Assert.AreEqual({"", "", "01:00", "02:00", "", "", ""}, Stĺpec(F.dgR1, 1))
+        Assert.IsTrue(F.dgR1.Rows(2).Selected AndAlso F.dgR1.Rows(3).Selected)
+        Stlač(F.cbDolu)
+        Assert.AreEqual("02:00", F.dgR1(1, 3).Value, "pod riadok nad PAU sa nepresúva")
+        Stlač(F.cbHore)
+        Assert.AreEqual({"", "01:00", "02:00", "", "", "", ""}, Stĺpec(F.dgR1, 1))
+        Vyber(F.dgR1, 4)
+        Stlač(F.cbDolu)
+        Assert.AreEqual("Riadky PAU, PX1 a PX2 nie je možné presúvať.", F.Tstatus1.Text)
+        Assert.AreEqual({"01", "02", "03", "04", "PAU", "PX1", "PX2"}, Stĺpec(F.dgR1, 0))
+    End Sub
+
+    <Test>
+    Public Sub VyčistiťRiadkyRozvrhuBlokovASekvencií()
+        F.dgR1(1, 1).Value = "09:00" : F.dgR1(2, 1).Value = "R3  (relé 3)"
+        F.dgR1(2, 4).Value = "VSE (všetky)" : F.dgR1(5, 4).Value = True
+        Vyber(F.dgR1, 1, 4)
+        F.VyčistiťToolStripMenuItem.PerformClick()
+        Assert.AreEqual({"02", Nothing, Nothing, "-------"}, {F.dgR1(0, 1).Value, F.dgR1(1, 1).Value, F.dgR1(2, 1).Value, F.dgR1(6, 1).Value})
+        Assert.AreEqual({"PAU", "", "R1  (relé 1)", "zapni (sec)", "00", False, "-------"},
+                        {F.dgR1(0, 4).Value, F.dgR1(1, 4).Value, F.dgR1(2, 4).Value, F.dgR1(3, 4).Value, F.dgR1(4, 4).Value, F.dgR1(5, 4).Value, F.dgR1(6, 4).Value})
+        F.BlokyDefToolStripMenuItem9.PerformClick()
+        F.SekvencieDefToolStripMenuItem10.PerformClick()
+        F.dgSekv(1, 2).Value = "01. stopa"
+        F.dgBloky.ClearSelection() : F.dgBloky(3, 5).Selected = True
+        F.BlokyVymazToolStripMenuItem11.PerformClick()
+        Assert.AreEqual({6, "", "", "", "0"}, {F.dgBloky(0, 5).Value, F.dgBloky(1, 5).Value, F.dgBloky(2, 5).Value, F.dgBloky(3, 5).Value, F.dgBloky(4, 5).Value})
+        Assert.AreEqual("min", F.dgBloky(2, 4).Value)
+        F.dgSekv.ClearSelection() : F.dgSekv(3, 2).Selected = True
+        F.SekvVymazToolStripMenuItem12.PerformClick()
+        Assert.AreEqual({"--", "--", "0"}, {F.dgSekv(1, 2).Value, F.dgSekv(2, 2).Value, F.dgSekv(3, 2).Value})
+    End Sub
+End Class
