@@ -327,7 +327,7 @@ Partial Public Class Form1
                                         dgRozvrh.item(1, dgRozvrh.rows.count - 3).value = ""
                                         dgRozvrh.item(2, dgRozvrh.rows.count - 3).value = akciazini
                                         dgRozvrh.item(3, dgRozvrh.rows.count - 3).value = riadok2
-                                        If dgRozvrh.item(3, dgRozvrh.rows.count - 3).text = "stopa" Then
+                                        If dgRozvrh.item(3, dgRozvrh.rows.count - 3).value = "stopa" Then
                                             If hodnotaZini <= 9 Then
                                                 dgRozvrh.item(4, dgRozvrh.rows.count - 3).value = "0" & hodnotaZini
                                             ElseIf hodnotaZini > 9 And hodnotaZini <= 90 Then
@@ -347,7 +347,7 @@ Partial Public Class Form1
                                         dgRozvrh.item(1, dgRozvrh.rows.count - 2).value = ""
                                         dgRozvrh.item(2, dgRozvrh.rows.count - 2).value = akciazini
                                         dgRozvrh.item(3, dgRozvrh.rows.count - 2).value = riadok2
-                                        If dgRozvrh.item(3, dgRozvrh.rows.count - 2).text = "stopa" Then
+                                        If dgRozvrh.item(3, dgRozvrh.rows.count - 2).value = "stopa" Then
                                             If hodnotaZini <= 9 Then
                                                 dgRozvrh.item(4, dgRozvrh.rows.count - 2).value = "0" & hodnotaZini
                                             ElseIf hodnotaZini > 9 And hodnotaZini <= 90 Then
@@ -367,7 +367,7 @@ Partial Public Class Form1
                                         dgRozvrh.item(1, dgRozvrh.rows.count - 1).value = ""
                                         dgRozvrh.item(2, dgRozvrh.rows.count - 1).value = akciazini
                                         dgRozvrh.item(3, dgRozvrh.rows.count - 1).value = riadok2
-                                        If dgRozvrh.item(3, dgRozvrh.rows.count - 1).text = "stopa" Then
+                                        If dgRozvrh.item(3, dgRozvrh.rows.count - 1).value = "stopa" Then
                                             If hodnotaZini <= 9 Then
                                                 dgRozvrh.item(4, dgRozvrh.rows.count - 1).value = "0" & hodnotaZini
                                             ElseIf hodnotaZini > 9 And hodnotaZini <= 90 Then
@@ -400,7 +400,7 @@ Partial Public Class Form1
                                         dgRozvrh.item(1, dgRozvrh.rows.count - 4).value = časzini
                                         dgRozvrh.item(2, dgRozvrh.rows.count - 4).value = akciazini
                                         dgRozvrh.item(3, dgRozvrh.rows.count - 4).value = riadok2
-                                        If dgRozvrh.item(3, dgRozvrh.rows.count - 4).text = "stopa" Then
+                                        If dgRozvrh.item(3, dgRozvrh.rows.count - 4).value = "stopa" Then
                                             If hodnotaZini <= 9 Then
                                                 dgRozvrh.item(4, dgRozvrh.rows.count - 4).value = "0" & hodnotaZini
                                             ElseIf hodnotaZini > 9 And hodnotaZini <= 90 Then

@@ -232,8 +232,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub dgR1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dgR1.CellEndEdit
-        ' Only columns 1 and 6 are checked. Edits in any other column go straight to clearing the
-        ' status text.
+        ' Columns 1 to 4 and 6 are checked against the rest of the row. Edits in columns 0 and 5 go
+        ' straight to clearing the status text.
         Select Case dgR1.CurrentCell.ColumnIndex ' kontrola dat po opuštění buňky, aktualizuje TstatusText
             Case 0
                 ' nebude mi, možná používat jako atribut
@@ -241,6 +241,12 @@ Partial Public Class Form1
                 ' Checks the time entered in column 1. It passes the grid and the column 0 value
                 ' from the same row, which may be Nothing when that cell is empty.
                 Module2.KontrolaČasu(dgR1, dgR1(0, dgR1.CurrentCell.RowIndex).Value)
+            Case 2
+                Module2.Kontrolavýstupu(dgR1)
+            Case 3
+                Module2.KontrolaAkcie(dgR1)
+            Case 4
+                Module2.KontrolaHodnoty(dgR1)
             Case 5
                 ' nebude mi, možná používat jako attribut
             Case 6
@@ -260,6 +266,12 @@ Partial Public Class Form1
                 ' nebude mi, možná používat jako atribut
             Case 1
                 Module2.KontrolaČasu(dgR2, dgR2(0, dgR2.CurrentCell.RowIndex).Value)
+            Case 2
+                Module2.Kontrolavýstupu(dgR2)
+            Case 3
+                Module2.KontrolaAkcie(dgR2)
+            Case 4
+                Module2.KontrolaHodnoty(dgR2)
             Case 5
                 ' nebude mi, možná používat jako attribut
             Case 6

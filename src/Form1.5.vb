@@ -5,14 +5,20 @@ Partial Public Class Form1
 
     Private Sub dgR3_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgR3.CellEndEdit
 
-        ' Only the time column (1) and the days column (6) are checked after editing. Both checks
-        ' get the row's column 0 value as context.
+        ' The time (1), output (2), action (3), value (4) and days (6) columns are checked after
+        ' editing. The time and days checks get the row's column 0 value as context.
         Select Case dgR3.CurrentCell.ColumnIndex
 
 
             Case 0
             Case 1
                 KontrolaČasu(dgR3, dgR3.Item(0, dgR3.CurrentCell.RowIndex).Value)
+            Case 2
+                Kontrolavýstupu(dgR3)
+            Case 3
+                KontrolaAkcie(dgR3)
+            Case 4
+                KontrolaHodnoty(dgR3)
             Case 5
 
             Case 6
@@ -29,6 +35,12 @@ Partial Public Class Form1
             Case 0
             Case 1
                 KontrolaČasu(dgR4, dgR4.Item(0, dgR4.CurrentCell.RowIndex).Value)
+            Case 2
+                Kontrolavýstupu(dgR4)
+            Case 3
+                KontrolaAkcie(dgR4)
+            Case 4
+                KontrolaHodnoty(dgR4)
             Case 5
 
             Case 6

@@ -300,7 +300,7 @@ Partial Public Class Form1
                                             Rozvrh.item(1, Rozvrh.rows.count - 3).value = ""
                                             Rozvrh.item(2, Rozvrh.rows.count - 3).value = Výstup
                                             Rozvrh.item(3, Rozvrh.rows.count - 3).value = Akcia
-                                            If Rozvrh.item(3, Rozvrh.rows.count - 3).text = "stopa" Then
+                                            If Rozvrh.item(3, Rozvrh.rows.count - 3).value = "stopa" Then
                                                 If hodnotaZini <= 9 Then
                                                     Rozvrh.item(4, Rozvrh.rows.count - 3).value = "0" & hodnotaZini
                                                 ElseIf hodnotaZini > 9 And hodnotaZini <= 90 Then
@@ -321,7 +321,7 @@ Partial Public Class Form1
                                             Rozvrh.item(1, Rozvrh.rows.count - 2).value = ""
                                             Rozvrh.item(2, Rozvrh.rows.count - 2).value = Výstup
                                             Rozvrh.item(3, Rozvrh.rows.count - 2).value = Akcia
-                                            If Rozvrh.item(3, Rozvrh.rows.count - 2).text = "stopa" Then
+                                            If Rozvrh.item(3, Rozvrh.rows.count - 2).value = "stopa" Then
                                                 If hodnotaZini <= 9 Then
                                                     Rozvrh.item(4, Rozvrh.rows.count - 2).value = "0" & hodnotaZini
                                                 ElseIf hodnotaZini > 9 And hodnotaZini <= 90 Then
@@ -344,7 +344,7 @@ Partial Public Class Form1
                                             Rozvrh.item(1, Rozvrh.rows.count - 1).value = ""
                                             Rozvrh.item(2, Rozvrh.rows.count - 1).value = Výstup
                                             Rozvrh.item(3, Rozvrh.rows.count - 1).value = Akcia
-                                            If Rozvrh.item(3, Rozvrh.rows.count - 1).text = "stopa" Then
+                                            If Rozvrh.item(3, Rozvrh.rows.count - 1).value = "stopa" Then
                                                 If hodnotaZini <= 9 Then
                                                     Rozvrh.item(4, Rozvrh.rows.count - 1).value = "0" & hodnotaZini
                                                 ElseIf hodnotaZini > 9 And hodnotaZini <= 90 Then
@@ -380,7 +380,7 @@ Partial Public Class Form1
                                             Rozvrh.item(1, Rozvrh.rows.count - 4).value = d
                                             Rozvrh.item(2, Rozvrh.rows.count - 4).value = Výstup
                                             Rozvrh.item(3, Rozvrh.rows.count - 4).value = Akcia
-                                            If Rozvrh.item(3, Rozvrh.rows.count - 4).text = "stopa" Then
+                                            If Rozvrh.item(3, Rozvrh.rows.count - 4).value = "stopa" Then
                                                 If hodnotaZini <= 9 Then
                                                     Rozvrh.item(4, Rozvrh.rows.count - 4).value = "0" & hodnotaZini
                                                 ElseIf hodnotaZini > 9 And hodnotaZini <= 90 Then

@@ -115,7 +115,7 @@ Partial Module Module2
                         Return 26
                     End If
                     For i = 1 To 7
-                        If IsNumeric(Mid(i + 26, 1)) Then
+                        If IsNumeric(Mid(RiadokIni, i + 26, 1)) Then
                             ' nič
                         Else
                             Return i + 26

@@ -206,7 +206,7 @@ Partial Module Module2
         If XX = False Then
             MsgBox("Bunka musí obsahovať čas vo formáte --:--")
             Rozvrh.CurrentCell.Value = "00:00"
-            Rozvrh.Item(1, Rozvrh.CurrentCell.ColumnIndex).Selected = True
+            Rozvrh.Item(1, Rozvrh.CurrentCell.RowIndex).Selected = True
         Else
 
             ' Re-read the completed cell so the range check sees the HH:MM form.
@@ -223,7 +223,7 @@ Partial Module Module2
             If YY > 23 Or ZZ > 59 Then
                 MsgBox("Max 23:59", 0)
                 Rozvrh.CurrentCell.Value = "00:00"
-                Rozvrh.Item(1, Rozvrh.CurrentCell.ColumnIndex).Selected = True
+                Rozvrh.Item(1, Rozvrh.CurrentCell.RowIndex).Selected = True
                 Exit Sub
             End If
 

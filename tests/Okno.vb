@@ -79,6 +79,13 @@ Public MustInherit Class Okno
         Next
     End Sub
 
+    ''' <summary>Zmení bunku ako používateľ a ukončí úpravu (udalosť CellEndEdit mriežky).</summary>
+    Protected Shared Sub Uprav(ByVal dg As DataGridView, ByVal stl As Integer, ByVal r As Integer, ByVal hodnota As String)
+        dg.CurrentCell = dg(stl, r)
+        dg.CurrentCell.Value = hodnota
+        GetType(DataGridView).GetMethod("OnCellEndEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dg, {New DataGridViewCellEventArgs(stl, r)})
+    End Sub
+
     Protected Shared Function Stĺpec(ByVal dg As DataGridView, ByVal s As Integer) As String()
         Dim v As New List(Of String)
         For Each r As DataGridViewRow In dg.Rows
