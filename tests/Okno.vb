@@ -21,6 +21,8 @@ Public MustInherit Class Okno
         Environment.CurrentDirectory = Priečinok
         ' Ako nový proces: hodnoty, ktoré dodáva set.txt, ešte nie sú nastavené.
         Restart = False : TypÚstredne = Nothing : SpojenieLAN = Nothing : Online = False
+        client = Nothing : ns = Nothing
+        PredSpustením()
         Otvor()
     End Sub
 
@@ -28,6 +30,10 @@ Public MustInherit Class Okno
     Public Sub Zavri()
         If Not F.IsDisposed AndAlso F.Visible Then F.Close()
         Application.DoEvents()
+    End Sub
+
+    ''' <summary>Čo má byť hotové pred spustením programu (napr. set.txt).</summary>
+    Protected Overridable Sub PredSpustením()
     End Sub
 
     ''' <summary>Otvorí hlavné okno (Form1_Load číta set.txt), ako pri spustení programu.</summary>
