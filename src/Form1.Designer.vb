@@ -1941,5 +1941,5 @@ Partial Class Form1
     Friend WithEvents DataGridViewTextBoxColumn5 As DataGridViewCheckBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn8 As DataGridViewTextBoxColumn
 
-    Public delgRep As Form1.delReportProg
+    Public delgRep As Form1.delReportProg = AddressOf reportProg
 End Class

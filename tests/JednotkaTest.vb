@@ -1,41 +1,9 @@
-Imports System.IO
 Imports MonTime
 
-''' <summary>
-''' Čítanie z jednotky: program sa pripojí cez LAN (set.txt) k zástupcovi ústredne, ktorého spustí
-''' test a do ktorého stavu test zapíše údaje.
-''' </summary>
+''' <summary>Čítanie z jednotky: displej, tlačidlá, rozvrhy, bloky a sekvencie.</summary>
 <TestFixture>
 Public Class JednotkaTest
-    Inherits Okno
-    Private jednotka As Jednotka.Jednotka
-
-    Protected Overrides Sub PredSpustením()
-        jednotka = New Jednotka.Jednotka("D201")
-        jednotka.Spusti(0)
-        File.WriteAllText(Path.Combine(Priečinok, "set.txt"), "COM8  15 127.0.0.1       0False D201" & jednotka.Port & vbCrLf)
-    End Sub
-
-    <TearDown>
-    Public Sub ZastavJednotku()
-        F.Close()
-        client.Close()
-        jednotka.Zastav()
-    End Sub
-
-    ''' <summary>Zapíše záznam D, T, P, S do slotu rozvrhu s (1-4) v jednotke.</summary>
-    Private Sub Záznam(ByVal s As Integer, ByVal slot As Integer, ByVal d As Byte, ByVal t As Byte, ByVal p As Byte, ByVal dni As Byte)
-        jednotka.Rozvrhy(s - 1, slot, 0) = d : jednotka.Rozvrhy(s - 1, slot, 1) = t
-        jednotka.Rozvrhy(s - 1, slot, 2) = p : jednotka.Rozvrhy(s - 1, slot, 3) = dni
-    End Sub
-
-    Private Function Riadok(ByVal dg As DataGridView, ByVal r As Integer) As String()
-        Dim v As New List(Of String)
-        For s = 0 To 6
-            v.Add("" & CStr(dg(s, r).Value))
-        Next
-        Return v.ToArray()
-    End Function
+    Inherits SJednotkou
 
     <Test>
     Public Sub DisplejJednotky()
