@@ -51,26 +51,20 @@ Public Class RozvrhTest
 
     <Test>
     Public Sub UloženýIniSaNačítaSpäť()
-        Dim súbor = Path.Combine(Priečinok, "rozvrh.ini")
-        VyplňRiadok1()
-        F.SaveFileDialog1.FileName = súbor
-        CezSúborovýDialóg(AddressOf F.UložiťiniSúborToolStripMenuItem.PerformClick)
-        F.VytvoriťNovýToolStripMenuItem.PerformClick()
-        F.OpenFileDialog1.FileName = súbor
-        CezSúborovýDialóg(AddressOf F.NačítaťiniSúborToolStripMenuItem1.PerformClick)
-        OverRiadok1()
-    End Sub
-
-    <Test>
-    Public Sub IniZKontextovéhoMenuSaNačítaSpäťCezHlavnéMenu()
-        Dim súbor = Path.Combine(Priečinok, "rozvrh2.ini")
-        VyplňRiadok1()
-        F.SaveFileDialog1.FileName = súbor
-        CezSúborovýDialóg(AddressOf F.UložiťiniSúborToolStripMenuItem1.PerformClick)
-        F.VytvoriťNovýToolStripMenuItem.PerformClick()
-        F.OpenFileDialog1.FileName = súbor
-        CezSúborovýDialóg(AddressOf F.NačítaťiniSúborToolStripMenuItem.PerformClick)
-        OverRiadok1()
+        ' Hlavné menu ukladá Form1.11 a načíta Form1.9, kontextové menu Form1.14 a Form1.13: každé
+        ' uloženie sa načíta tým druhým.
+        For Each dvojica In {New ToolStripMenuItem() {F.UložiťiniSúborToolStripMenuItem, F.NačítaťiniSúborToolStripMenuItem1},
+                             New ToolStripMenuItem() {F.UložiťiniSúborToolStripMenuItem1, F.NačítaťiniSúborToolStripMenuItem}}
+            Dim súbor = Path.Combine(Priečinok, dvojica(0).Name & ".ini")
+            F.VytvoriťNovýToolStripMenuItem.PerformClick()
+            VyplňRiadok1()
+            F.SaveFileDialog1.FileName = súbor
+            CezSúborovýDialóg(AddressOf dvojica(0).PerformClick)
+            F.VytvoriťNovýToolStripMenuItem.PerformClick()
+            F.OpenFileDialog1.FileName = súbor
+            CezSúborovýDialóg(AddressOf dvojica(1).PerformClick)
+            OverRiadok1()
+        Next
     End Sub
 
     <Test>

@@ -65,6 +65,10 @@ Public Class SpustenieTest
         CezDialóg(AddressOf okno.Button9.PerformClick,
                   Sub(d)
                       Dim f2 = CType(d, Form2)
+                      f2.cbCom.Text = "/dev/ttyS0"
+                      f2.OK_Button.PerformClick()
+                      Assert.AreEqual("Názov portu môže mať najviac 6 znakov.", f2.lblChyba.Text)
+                      f2.cbCom.Text = "COM3"
                       f2.rbLAN.Checked = True
                       f2.tbIp.Text = "127.0.0.1"
                       f2.tbPort.Text = "x"
