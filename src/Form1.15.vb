@@ -260,9 +260,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub KopírovaťToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
-        ' dgBloky is checked first, so if both grids have exactly one cell selected, the copy
-        ' comes from dgBloky.
-        If dgBloky.SelectedCells.Count = 1 Then
+        ' dgBloky is checked first unless the menu was opened on dgSekv: under Mono a right click
+        ' selects a cell without focusing its grid, so dgBloky_Leave may not have cleared dgBloky.
+        If dgBloky.SelectedCells.Count = 1 And ContextMenuStrip2.SourceControl IsNot dgSekv Then
             KópiaBunky = CStr(dgBloky.SelectedCells(0).Value)
             čStĺpcaKópie = dgBloky.SelectedCells(0).ColumnIndex
         ElseIf dgSekv.SelectedCells.Count = 1 Then
@@ -275,8 +275,8 @@ Partial Public Class Form1
         Dim Riadok As Object
         Dim Tabulka As Object
 
-        ' Paste goes to dgBloky whenever it has any selection, even if dgSekv also has one.
-        If dgBloky.SelectedCells.Count > 0 Then
+        ' Paste goes to dgBloky whenever it has any selection, unless the menu was opened on dgSekv.
+        If dgBloky.SelectedCells.Count > 0 And ContextMenuStrip2.SourceControl IsNot dgSekv Then
             Tabulka = dgBloky
         ElseIf dgSekv.SelectedCells.Count > 0 Then
             Tabulka = dgSekv

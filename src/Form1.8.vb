@@ -7,8 +7,9 @@ Partial Public Class Form1
     Private Sub dgR1_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgR1.Leave
 
         ' Skip clearing when focus moved to either move button, so those buttons still act on the
-        ' cells selected in this grid. All four Leave handlers keep this rule.
-        If Not cbDolu.Focused And Not cbHore.Focused Then
+        ' cells selected in this grid. The button is tested as the form's ActiveControl: under Mono
+        ' it is not yet Focused when Leave is raised. All four Leave handlers keep this rule.
+        If ActiveControl IsNot cbDolu And ActiveControl IsNot cbHore Then
             ' Unselect any selected dgcells
             If Me.dgR1.SelectedCells.Count > 0 Then
                 ' Declared without a type, so dgcell is Object and setting Selected is late-bound;
@@ -23,7 +24,7 @@ Partial Public Class Form1
 
     Private Sub dgR2_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgR2.Leave
         ' Same rule as dgR1_Leave.
-        If Not cbDolu.Focused And Not cbHore.Focused Then
+        If ActiveControl IsNot cbDolu And ActiveControl IsNot cbHore Then
             ' Unselect any selected dgcells
             If Me.dgR2.SelectedCells.Count > 0 Then
                 Dim dgcell
@@ -36,7 +37,7 @@ Partial Public Class Form1
 
     Private Sub dgR3_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgR3.Leave
         ' Same rule as dgR1_Leave.
-        If Not cbDolu.Focused And Not cbHore.Focused Then
+        If ActiveControl IsNot cbDolu And ActiveControl IsNot cbHore Then
             ' Unselect any selected dgcells
             If Me.dgR3.SelectedCells.Count > 0 Then
                 Dim dgcell
@@ -52,7 +53,7 @@ Partial Public Class Form1
     ''' Same rule as dgR1_Leave.
     ''' </summary>
     Private Sub dgR4_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgR4.Leave
-        If Not cbDolu.Focused And Not cbHore.Focused Then
+        If ActiveControl IsNot cbDolu And ActiveControl IsNot cbHore Then
             ' Unselect any selected dgcells
             If Me.dgR4.SelectedCells.Count > 0 Then
                 Dim dgcell

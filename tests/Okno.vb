@@ -78,6 +78,7 @@ Public MustInherit Class Okno
 
     ''' <summary>Vyberie riadky ako klik na ich hlavičky.</summary>
     Protected Shared Sub Vyber(ByVal dg As DataGridView, ByVal ParamArray riadky() As Integer)
+        dg.Focus()
         dg.CurrentCell = dg(1, riadky(0))
         dg.ClearSelection()
         For Each r In riadky

@@ -96,6 +96,8 @@ Public Class RozvrhTest
                                GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tlačidlo, {udalosť})
                            End Sub
         t.Start()
+        ' Klik najprv presunie fokus z mriežky na tlačidlo (udalosť Leave mriežky).
+        tlačidlo.Focus()
         GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tlačidlo, {udalosť})
     End Sub
 
@@ -114,6 +116,33 @@ Public Class RozvrhTest
         Stlač(F.cbDolu)
         Assert.AreEqual("Riadky PAU, PX1 a PX2 nie je možné presúvať.", F.Tstatus1.Text)
         Assert.AreEqual({"01", "02", "03", "04", "PAU", "PX1", "PX2"}, Stĺpec(F.dgR1, 0))
+    End Sub
+
+    ''' <summary>
+    ''' Pravý klik ako pod Mono: vyberie bunku bez presunu fokusu a mriežka dostane WM_CONTEXTMENU,
+    ''' ktorým otvorí svoje ContextMenuStrip2.
+    ''' </summary>
+    Private Sub CezMenu(ByVal dg As DataGridView, ByVal stl As Integer, ByVal r As Integer, ByVal položka As ToolStripMenuItem)
+        dg.ClearSelection() : dg(stl, r).Selected = True
+        Dim bod = dg.PointToScreen(dg.GetCellDisplayRectangle(stl, r, False).Location)
+        Dim správa = Message.Create(dg.Handle, &H7B, dg.Handle, New IntPtr(bod.Y << 16 Or bod.X))
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dg, {správa})
+        položka.PerformClick()
+    End Sub
+
+    <Test>
+    Public Sub KopírovaťVložiťVBlokochAVSekvenciách()
+        F.BlokyDefToolStripMenuItem9.PerformClick()
+        F.SekvencieDefToolStripMenuItem10.PerformClick()
+        F.dgBloky(1, 0).Value = "25" : F.dgSekv(2, 0).Value = "12. stopa"
+        CezMenu(F.dgBloky, 1, 0, F.ToolStripMenuItem2)
+        CezMenu(F.dgBloky, 1, 2, F.VložiťToolStripMenuItem1)
+        Assert.AreEqual("25", F.dgBloky(1, 2).Value)
+        ' Blok ostal vybraný: kopírovanie a vloženie v sekvenciách berú mriežku, na ktorej je menu.
+        CezMenu(F.dgSekv, 2, 0, F.ToolStripMenuItem2)
+        CezMenu(F.dgSekv, 2, 2, F.VložiťToolStripMenuItem1)
+        Assert.AreEqual("12. stopa", F.dgSekv(2, 2).Value)
+        Assert.AreEqual("25", F.dgBloky(1, 2).Value)
     End Sub
 
     <Test>
