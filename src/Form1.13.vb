@@ -259,7 +259,7 @@ Partial Public Class Form1
                             ' A line whose fields all match the defaults changes nothing. Any
                             ' other line with "xx" overwrites all 102 rows with the same
                             ' values.
-                            If časzini <> "00:00" Or akciazini <> "R1 (relé 1)" Or _
+                            If časzini <> "00:00" Or akciazini <> "R1  (relé 1)" Or _
                                 riadok2 <> "zapni (sec)" Or povoleniezini <> False Or dnizini <> "-------" Or hodnotaZini <> "00" Then
                                 ' dopln bunky na 102
                                 For iPridaj = 1 To 102 - dgRozvrh.rows.count

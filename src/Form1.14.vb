@@ -120,8 +120,12 @@ Partial Public Class Form1
         If KontrolaRozvrhu(dgR2) = True Then chyby = 1 : chybyBlokov = chybyBlokov + 2
         If KontrolaRozvrhu(dgR3) = True Then chyby = 1 : chybyBlokov = chybyBlokov + 4
         If KontrolaRozvrhu(dgR4) = True Then chyby = 1 : chybyBlokov = chybyBlokov + 8
-        If KontrolaBlokov() = True Then chyby = chyby + 2
-        If kontrolaSekvencií() = True Then chyby = chyby + 4
+        ' Blocks and sequences are checked, and later written, only for the D201 model, as in
+        ' the main menu's save.
+        If TypÚstredne = "D201" Then
+            If KontrolaBlokov() = True Then chyby = chyby + 2
+            If kontrolaSekvencií() = True Then chyby = chyby + 4
+        End If
 
         ' The file is written only when every check passes. Cases 1 to 7 cover each combination of
         ' the three error bits.
@@ -170,18 +174,20 @@ Partial Public Class Form1
                     ' skipped.
                     texty = texty & vbNewLine
                 Next
-                texty = texty & (vbNewLine & vbNewLine)
-                ' Blocks are written as numbers 1 to 9 from columns 1 to 4. Column 0 is not
-                ' written.
-                For i = 0 To 8
-                    texty = texty & (blokDoSúboru(dgBloky(1, i), dgBloky(2, i), dgBloky(3, i), dgBloky(4, i), i + 1))
-                Next
-                texty = texty & (vbNewLine & vbNewLine)
-                ' Sequences 1 to 4 are taken from columns 1 to 3 of rows 0 to 3.
-                texty = texty & (sekvDoSúboru(1, dgSekv(1, 0), dgSekv(2, 0), dgSekv(3, 0)))
-                texty = texty & (sekvDoSúboru(2, dgSekv(1, 1), dgSekv(2, 1), dgSekv(3, 1)))
-                texty = texty & (sekvDoSúboru(3, dgSekv(1, 2), dgSekv(2, 2), dgSekv(3, 2)))
-                texty = texty & (sekvDoSúboru(4, dgSekv(1, 3), dgSekv(2, 3), dgSekv(3, 3)))
+                If TypÚstredne = "D201" Then
+                    texty = texty & (vbNewLine & vbNewLine)
+                    ' Blocks are written as numbers 1 to 9 from columns 1 to 4. Column 0 is not
+                    ' written.
+                    For i = 0 To 8
+                        texty = texty & (blokDoSúboru(dgBloky(1, i), dgBloky(2, i), dgBloky(3, i), dgBloky(4, i), i + 1))
+                    Next
+                    texty = texty & (vbNewLine & vbNewLine)
+                    ' Sequences 1 to 4 are taken from columns 1 to 3 of rows 0 to 3.
+                    texty = texty & (sekvDoSúboru(1, dgSekv(1, 0), dgSekv(2, 0), dgSekv(3, 0)))
+                    texty = texty & (sekvDoSúboru(2, dgSekv(1, 1), dgSekv(2, 1), dgSekv(3, 1)))
+                    texty = texty & (sekvDoSúboru(3, dgSekv(1, 2), dgSekv(2, 2), dgSekv(3, 2)))
+                    texty = texty & (sekvDoSúboru(4, dgSekv(1, 3), dgSekv(2, 3), dgSekv(3, 3)))
+                End If
                 texty = texty & (vbNewLine & vbNewLine)
 
                 ' File number 1 is opened for Output, which replaces an existing file of the same

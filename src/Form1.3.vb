@@ -131,7 +131,7 @@ Partial Public Class Form1
                 Me.Label42.Text = "TIME SYSTEM D204"
 
                 TypÚstredneZmen("D204")
-                ' Only the D204 branch disables this item. The D201 branch does not enable it.
+                ' Only the D204 branch disables this item; TypÚstredneZmen("D201") enables it again.
                 Me.ToolStripMenuItem8.Enabled = False
             End If
 

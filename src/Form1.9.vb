@@ -232,7 +232,7 @@ Partial Public Class Form1
                     Select Case LCase(Mid(hodnota, 5, 2))
                         Case "xx"
                             ' hodnotaZini is not assigned anywhere in this method.
-                            If d <> "00:00" Or Výstup <> "R1 (relé 1)" Or Akcia <> "zapni (sec)" Or Pov <> False Or Dni <> "-------" Or hodnotaZini <> "00" Then
+                            If d <> "00:00" Or Výstup <> "R1  (relé 1)" Or Akcia <> "zapni (sec)" Or Pov <> False Or Dni <> "-------" Or hodnotaZini <> "00" Then
                                 ' This pads the grid up to 102 rows. A grid that already has 102
                                 ' rows adds none, because the loop end is zero.
                                 For i3 = 1 To 102 - Rozvrh.rows.count

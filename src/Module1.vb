@@ -227,6 +227,7 @@ Public kurzor As Integer
             Form1.SekvencieToolStripMenuItem1.Visible = True
             Form1.AktuálnyRozvrhSekvencieABlokyToolStripMenuItem1.Visible = True
             Form1.ToolStripMenuItem8.Visible = True
+            Form1.ToolStripMenuItem8.Enabled = True
             Form1.gbD201.Text = "D201 online"
             Form1.Label42.Text = "TIME SYSTEM D201"
         End If

@@ -34,15 +34,19 @@ Public Class RozvrhTest
         ' Očíslované riadky musia byť pred uložením úplné: prázdne 02-04 sa odoberú.
         Vyber(F.dgR1, 1, 2, 3)
         F.tsOdobraťRIadok.PerformClick()
-        F.BlokyDefToolStripMenuItem9.PerformClick()
-        F.SekvencieDefToolStripMenuItem10.PerformClick()
-        F.dgBloky(1, 2).Value = "25" : F.dgBloky(2, 2).Value = "sec" : F.dgBloky(4, 2).Value = "-7"
-        F.dgSekv(1, 1).Value = "3. blok (B3)" : F.dgSekv(2, 1).Value = "12. stopa"
         F.dgR1(1, 0).Value = "07:30" : F.dgR1(2, 0).Value = "R2  (relé 2)" : F.dgR1(3, 0).Value = "zapni (min)"
         F.dgR1(4, 0).Value = "05" : F.dgR1(5, 0).Value = True : F.dgR1(6, 0).Value = "1-3-5--"
     End Sub
 
+    Private Sub VyplňBlokyASekvencie()
+        F.BlokyDefToolStripMenuItem9.PerformClick()
+        F.SekvencieDefToolStripMenuItem10.PerformClick()
+        F.dgBloky(1, 2).Value = "25" : F.dgBloky(2, 2).Value = "sec" : F.dgBloky(4, 2).Value = "-7"
+        F.dgSekv(1, 1).Value = "3. blok (B3)" : F.dgSekv(2, 1).Value = "12. stopa"
+    End Sub
+
     Private Sub OverRiadok1()
+        Assert.AreEqual({"01", "PAU", "PX1", "PX2"}, Stĺpec(F.dgR1, 0))
         Assert.AreEqual({"01", "07:30", "R2  (relé 2)", "zapni (min)", "05", "True", "1-3-5--"},
                         {F.dgR1(0, 0).Value, F.dgR1(1, 0).Value, F.dgR1(2, 0).Value, F.dgR1(3, 0).Value, F.dgR1(4, 0).Value, CStr(F.dgR1(5, 0).Value), F.dgR1(6, 0).Value})
         Assert.AreEqual({"25", "sec", "-7"}, {F.dgBloky(1, 2).Value, F.dgBloky(2, 2).Value, F.dgBloky(4, 2).Value})
@@ -58,6 +62,7 @@ Public Class RozvrhTest
             Dim súbor = Path.Combine(Priečinok, dvojica(0).Name & ".ini")
             F.VytvoriťNovýToolStripMenuItem.PerformClick()
             VyplňRiadok1()
+            VyplňBlokyASekvencie()
             F.SaveFileDialog1.FileName = súbor
             CezSúborovýDialóg(AddressOf dvojica(0).PerformClick)
             F.VytvoriťNovýToolStripMenuItem.PerformClick()
@@ -65,6 +70,22 @@ Public Class RozvrhTest
             CezSúborovýDialóg(AddressOf dvojica(1).PerformClick)
             OverRiadok1()
         Next
+    End Sub
+
+    <Test>
+    Public Sub NaD204ObeUloženiaZapíšuLenRozvrhy()
+        ' Bloky a sekvencie sú skryté a prázdne ako po spustení.
+        F.D204TSMI.PerformClick()
+        VyplňRiadok1()
+        Dim súbory As New List(Of String)
+        For Each položka In {F.UložiťiniSúborToolStripMenuItem, F.UložiťiniSúborToolStripMenuItem1}
+            súbory.Add(Path.Combine(Priečinok, položka.Name & ".ini"))
+            F.SaveFileDialog1.FileName = súbory.Last()
+            CezSúborovýDialóg(AddressOf položka.PerformClick)
+        Next
+        Assert.AreEqual(File.ReadAllText(súbory(0)), File.ReadAllText(súbory(1)))
+        StringAssert.Contains("R1/P01/07:30/PV/R02/Za05m/1030500", File.ReadAllText(súbory(1)))
+        StringAssert.DoesNotContain("blok", File.ReadAllText(súbory(1)))
     End Sub
 
     <Test>

@@ -41,6 +41,8 @@ Public Class SpustenieTest
         Assert.IsTrue(F.D204TSMI.Checked)
         Assert.IsTrue(F.D201OnlineToolStripMenuItem.Checked)
         Assert.AreEqual(New Size(372, 252), F.Size)
+        F.D201TSMI.PerformClick()
+        Assert.IsTrue(F.ToolStripMenuItem8.Enabled, "Nástroje › Bloky a sekvencie po D204 → D201")
     End Sub
 
     <Test>
