@@ -48,14 +48,14 @@ Partial Module Module2
                 Form1.Tstatus1.Text = "Riadky PAU, PX1 a PX2 nie je možné presúvať."
 
             Else
-                ' The selection is taken as one contiguous block starting at x.
-                For i = x To x + pocet - 1
-                    buffer(zamok) = rozvrh.rows(i)
-                    zamok += 1
+                ' The selected rows, adjacent or not, are taken in order and put back as one block
+                ' starting at x - 1.
+                For i = x To rozvrh.rows.count - 4
+                    If rozvrh.rows(i).Selected Then buffer(zamok) = rozvrh.rows(i) : zamok += 1
                 Next
                 ' Removing from the bottom up keeps the lower indices valid.
-                For i = x + pocet - 1 To x Step -1
-                    rozvrh.Rows.RemoveAt(i)
+                For i = pocet - 1 To 0 Step -1
+                    rozvrh.Rows.RemoveAt(buffer(i).Index)
                 Next
 
                 ' Inserting at x - 1 from the last buffered row back keeps the block's order; with
@@ -98,22 +98,20 @@ Partial Module Module2
         Application.DoEvents()
         Dim buffer(0 To pocet) As DataGridViewRow
 
+        ' The selected rows, adjacent or not, are taken in order. They go back as one block that
+        ' ends one row below the last of them, so x is where that block starts now.
         For i = 0 To rozvrh.rows.count - 1
-            If rozvrh.rows(i).Selected Then Exit For
+            If rozvrh.rows(i).Selected Then buffer(zamok) = rozvrh.rows(i) : zamok += 1
         Next
-        x = i
         If pocet <> 0 Then
+            x = buffer(pocet - 1).Index - pocet + 1
             If rozvrh.rows(rozvrh.rows.count - 1).selected Or rozvrh.rows(rozvrh.rows.count - 2).selected Or rozvrh.rows(rozvrh.rows.count - 3).selected Then
                 Form1.Tstatus1.Text = "Riadky PAU, PX1 a PX2 nie je možné presúvať."
 
             ElseIf x + pocet < rozvrh.rows.count - 3 Then
                 ' The block's last row must stay above PAU; at the lower end nothing moves.
-                For i = x To x + pocet - 1
-                    buffer(zamok) = rozvrh.rows(i)
-                    zamok += 1
-                Next
-                For i = x + pocet - 1 To x Step -1
-                    rozvrh.Rows.RemoveAt(i)
+                For i = pocet - 1 To 0 Step -1
+                    rozvrh.Rows.RemoveAt(buffer(i).Index)
                 Next
 
                 For i = pocet - 1 To 0 Step -1

@@ -133,6 +133,16 @@ Public Class RozvrhTest
         Assert.AreEqual("02:00", F.dgR1(1, 3).Value, "pod riadok nad PAU sa nepresúva")
         Stlač(F.cbHore)
         Assert.AreEqual({"", "01:00", "02:00", "", "", "", ""}, Stĺpec(F.dgR1, 1))
+        ' Nesusedné riadky sa presunú samy, spolu ako jeden blok.
+        F.dgR1(1, 3).Value = "03:00"
+        Vyber(F.dgR1, 1, 3)
+        Stlač(F.cbHore)
+        Assert.AreEqual({"01:00", "03:00", "", "02:00", "", "", ""}, Stĺpec(F.dgR1, 1))
+        Assert.AreEqual(2, F.dgR1.SelectedRows.Count)
+        Assert.IsTrue(F.dgR1.Rows(0).Selected AndAlso F.dgR1.Rows(1).Selected)
+        Vyber(F.dgR1, 0, 2)
+        Stlač(F.cbDolu)
+        Assert.AreEqual({"03:00", "02:00", "01:00", "", "", "", ""}, Stĺpec(F.dgR1, 1))
         Vyber(F.dgR1, 4)
         Stlač(F.cbDolu)
         Assert.AreEqual("Riadky PAU, PX1 a PX2 nie je možné presúvať.", F.Tstatus1.Text)
