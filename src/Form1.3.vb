@@ -83,8 +83,8 @@ Partial Public Class Form1
 
             ' set.txt is one fixed-column line: 1-6 port name, 7 LAN flag, 8 speed index, 10-24
             ' IP, 26 last speed, 27-31 online flag, 33-36 unit type, 37-44 TCP port. For example,
-            ' "COM3  05" gives port "COM3  ", serial link and index 5.
-            com = Mid(JedenRiadok, 1, 6)
+            ' "COM3  05" gives port "COM3", serial link and index 5.
+            com = Trim(Mid(JedenRiadok, 1, 6))
 
             ' POSLEDNÁ RÝCHLOSŤ
             stupeňrýchlosti = CInt(Mid(JedenRiadok, 8, 1))
@@ -159,7 +159,9 @@ Partial Public Class Form1
 
         Catch
             ' Any read or parse failure lands here, leaving the earlier fields at their defaults
-            ' and only setting the baud rate from the current index.
+            ' and only setting the baud rate from the current index. An empty set.txt fails in
+            ' LineInput, so file number 2 is closed here too.
+            FileClose(2)
             Serialport4.BaudRate = CInt(rýchlosti(RýchlosťPripojenia))
 
         End Try

@@ -46,6 +46,14 @@ Public Class SpustenieTest
     End Sub
 
     <Test>
+    Public Sub SériovýPortZoSetTxtBezMedzier()
+        F.Close()
+        File.WriteAllText(Path.Combine(Priečinok, "set.txt"), "COM3  05 000.000.000.000 5False D2011000" & vbCrLf)
+        Otvor()
+        Assert.AreEqual("COM3", Serialport4.PortName)
+    End Sub
+
+    <Test>
     Public Sub NastaveniaOtvoriaForm2AZrušiťNemeníNič()
         Dim predtým = Ip
         CezDialóg(AddressOf F.NastaveniaCOMToolStripMenuItem.PerformClick,
