@@ -270,8 +270,8 @@ Partial Public Class Form1
             End Select
         Next
 
-        ' pretac starts True and becomes False only when an echo differs from the byte that was
-        ' sent.
+        ' pretac starts True and becomes False when an echo differs from the byte that was sent,
+        ' or when a write times out or an echo cannot be read.
         pretac = True
        
         Try
@@ -296,6 +296,8 @@ Partial Public Class Form1
                         ns.Write(bafre, 0, 1)
                     End If
                 Catch ex As TimeoutException
+                    Tstatus1.Text = "Pri odosielaní došlo k chybe. Pokúste sa o odoslanie znovu."
+                    pretac = False
                     Return pretac
                 End Try
 
@@ -307,6 +309,8 @@ Partial Public Class Form1
                             odpoveď = CStr(ns.ReadByte)
                         End If
                     Catch ex As System.Exception
+                        Tstatus1.Text = "Pri odosielaní došlo k chybe. Pokúste sa o odoslanie znovu."
+                        pretac = False
                         Return pretac
                     End Try
                     ' A zero byte counts as no reply, and reading goes on until a nonzero byte

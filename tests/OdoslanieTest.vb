@@ -157,4 +157,23 @@ Public Class OdoslanieTest
         Assert.AreEqual(&H80, jednotka.Rozvrhy(0, 0, 0))
         Assert.IsTrue(F.Button9.Enabled)
     End Sub
+
+    <Test>
+    Public Sub BlokyBezOzvenyOhlásiaChybu()
+        ' Na mieste jednotky partner, ktorý vráti len príkaz &HF8 a na ďalšie bajty neodpovie.
+        Dim poslucháč As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        poslucháč.Start()
+        Using klient As New Net.Sockets.TcpClient("127.0.0.1", CType(poslucháč.LocalEndpoint, Net.IPEndPoint).Port),
+              partner = poslucháč.AcceptTcpClient()
+            klient.ReceiveTimeout = 300
+            Threading.Tasks.Task.Run(Sub() partner.GetStream().WriteByte(CByte(partner.GetStream().ReadByte())))
+            UpravBlokyASekvencie()
+            F.Timer1.Enabled = False
+            ns = klient.GetStream()
+            F.SekvencieToolStripMenuItem1.PerformClick()
+            Počkaj()
+            Assert.AreEqual("Pri odosielaní došlo k chybe. Pokúste sa o odoslanie znovu.", F.Tstatus1.Text)
+        End Using
+        poslucháč.Stop()
+    End Sub
 End Class
