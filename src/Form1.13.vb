@@ -25,7 +25,7 @@ Partial Public Class Form1
         kap = ""
         strcesta = ""
 
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then OpenFileDialog1.FileName = ""
         ' Loading is skipped when FileName is empty or still holds the designer default, which
         ' is what a cancelled dialog leaves behind.
         If OpenFileDialog1.FileName <> "" And OpenFileDialog1.FileName <> "OpenFileDialog1" Then

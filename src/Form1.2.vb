@@ -2,7 +2,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Function VráťSekv(ByVal i As Integer) As String
-        Return CStr(dgSekv.Item(0, 1).Value)
+        Return CStr(dgSekv.Item(0, i).Value)
     End Function
 
     ''' <summary>

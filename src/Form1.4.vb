@@ -40,8 +40,7 @@ Partial Public Class Form1
                 For Each tlacitko As System.Windows.Forms.Control In Panel1.Controls
                     If InStr(tlacitko.Tag, "Popisok") Then tlacitko.BackColor = System.Drawing.Color.Transparent
                 Next
-                ' This entry is painted Blue, not DeepSkyBlue like the others.
-                Label5.BackColor = Color.Blue
+                Label5.BackColor = Color.DeepSkyBlue
             Case 6 ' result
                 For Each tlacitko As System.Windows.Forms.Control In Panel1.Controls
                     If InStr(tlacitko.Tag, "Popisok") Then tlacitko.BackColor = System.Drawing.Color.Transparent

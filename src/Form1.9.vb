@@ -20,11 +20,11 @@ Partial Public Class Form1
         LWord = ""
         b = ""
 
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then OpenFileDialog1.FileName = ""
 
 
-        ' An empty name or the dialog's default name is treated as no file chosen. The result of
-        ' ShowDialog is not checked.
+        ' An empty name or the dialog's default name is treated as no file chosen. A cancelled
+        ' dialog has cleared the name just above.
         If OpenFileDialog1.FileName = "" Or OpenFileDialog1.FileName = "OpenFileDialog1" Then Exit Sub
         'Kontrólovanie správnosti sintaxe v *.ini súbore
 
