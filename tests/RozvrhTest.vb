@@ -55,7 +55,8 @@ Public Class RozvrhTest
 
     <Test>
     Public Sub UloženýIniSaNačítaSpäť()
-        ' Hlavné menu ukladá Form1.11 a načíta Form1.9, kontextové menu Form1.14 a Form1.13: každé
+        ' Hlavné menu ukladá (Form1.UlozenieIni) a načíta (Form1.NacitanieIni), kontextové menu tiež
+        ' (Form1.UlozenieIniZKontextovehoMenu, Form1.NacitanieIniZKontextovehoMenu): každé
         ' uloženie sa načíta tým druhým.
         For Each dvojica In {New ToolStripMenuItem() {F.UložiťiniSúborToolStripMenuItem, F.NačítaťiniSúborToolStripMenuItem1},
                              New ToolStripMenuItem() {F.UložiťiniSúborToolStripMenuItem1, F.NačítaťiniSúborToolStripMenuItem}}
