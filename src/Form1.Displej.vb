@@ -33,7 +33,7 @@ Partial Public Class Form1
         posz = 1
         Dim vysledok As String
         nasleduje = 0
-        Dim navratovy As String = CStr(0)
+        Dim navratovy As String = "0"
         Try
 
             If SpojenieLAN = "0" Then

@@ -265,7 +265,7 @@ Partial Public Class Form1
             S = 1
             While S <= 3
                 If S = 3 Then
-                    dgSekv.Item(S, i).Value = CStr(0)
+                    dgSekv.Item(S, i).Value = "0"
                 Else
                     dgSekv.Item(S, i).Value = "--"
                 End If

@@ -284,7 +284,7 @@ Partial Public Class Form1
                     ' index.
                     Invoke(delgRep, i)
                 End If
-                odpoveď = CByte(0)
+                odpoveď = 0
                 bafre(0) = pole(i)
 
                 Try

@@ -462,7 +462,7 @@ Partial Public Class Form1
         ' time, and the letter case of member names does not matter.
         Dim data As Object
         Dim behRozvrhu As Integer
-        Dim akturálnaTabStránka As String
+        Dim aktuálnaTabStránka As String
 
 
         'Vypnutie timera
@@ -487,8 +487,8 @@ Partial Public Class Form1
 
         ' The tab name chooses both the grid and the schedule number 1 to 4 passed to
         ' znovuNačítanie. Any other tab ends the method here.
-        akturálnaTabStránka = Tab.SelectedTab.Name
-        Select Case akturálnaTabStránka
+        aktuálnaTabStránka = Tab.SelectedTab.Name
+        Select Case aktuálnaTabStránka
             Case "tpR1"
                 data = dgR1
                 behRozvrhu = 1

@@ -406,7 +406,7 @@ Partial Public Class Form1
     ''' direction flips and the picture steps back at once, so it never passes the bound by more
     ''' than one step.
     ''' </summary>
-    Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tskákanieLopty.Tick
+    Private Sub tskákanieLopty_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tskákanieLopty.Tick
         If SmeromHore = True Then
             If PictureBox9.Location.Y <= -4 Then
 

@@ -51,7 +51,7 @@ Partial Public Class Form1
         Me.ZmazaťToolStripMenuItem7.Enabled = False
 
 
-        zapis(0) = CInt(&HFE)
+        zapis(0) = &HFE
 
         rýchlosti(0) = "1200"
         rýchlosti(1) = "2400"
@@ -224,14 +224,14 @@ Partial Public Class Form1
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' Each tick puts &HFE back into zapis(0) before volanie runs.
-        zapis(0) = CInt(&HFE)
+        zapis(0) = &HFE
 
         Call volanie()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        tlacidlo(0) = CInt(&HF0)
+        tlacidlo(0) = &HF0
         ' SpojenieLAN "0" means serial. Any other value writes to the network stream ns.
         If SpojenieLAN = "0" Then
             ' Only the first byte of tlacidlo is sent.
@@ -242,7 +242,7 @@ Partial Public Class Form1
 
 
         ' Only Button1 also resets zapis(0) after sending.
-        zapis(0) = CInt(&HFE)
+        zapis(0) = &HFE
 
         Panel1.Focus()
     End Sub
@@ -251,7 +251,7 @@ Partial Public Class Form1
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
 
-        tlacidlo(0) = CInt(&HF1)
+        tlacidlo(0) = &HF1
 
         If SpojenieLAN = "0" Then
             Serialport4.Write(tlacidlo, 0, 1)
@@ -266,7 +266,7 @@ Partial Public Class Form1
 
 
 
-        tlacidlo(0) = CInt(&HF2)
+        tlacidlo(0) = &HF2
 
         If SpojenieLAN = "0" Then
             Serialport4.Write(tlacidlo, 0, 1)
@@ -281,7 +281,7 @@ Partial Public Class Form1
 
 
 
-        tlacidlo(0) = CInt(&HF3)
+        tlacidlo(0) = &HF3
         If SpojenieLAN = "0" Then
             Serialport4.Write(tlacidlo, 0, 1)
         Else

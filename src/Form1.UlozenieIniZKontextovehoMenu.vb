@@ -412,7 +412,7 @@ Partial Public Class Form1
             For j = 1 To 3
                 ' Column 3 of each sequence gets "0", and columns 1 and 2 get "--". Column 0 is
                 ' left as it is.
-                If j = 3 Then dgSekv(j, i).Value = CStr(0) Else dgSekv(j, i).Value = "--"
+                If j = 3 Then dgSekv(j, i).Value = "0" Else dgSekv(j, i).Value = "--"
             Next
         Next
     End Sub

@@ -43,8 +43,8 @@ Public kurzor As Integer
     Public Sub ZabezpečZmenuStatusu()
     End Sub
 
-    Public Sub ZmenRozmer(ByVal MaBytOnlineOnline As Boolean)
-        If MaBytOnlineOnline Then
+    Public Sub ZmenRozmer(ByVal MaBytOnline As Boolean)
+        If MaBytOnline Then
             Online = True
             Form1.gbD201.Location = New Point(12, 27)
             Form1.Height = 252
@@ -134,7 +134,7 @@ Public kurzor As Integer
                 If j <> 3 Then
                     Form1.dgSekv.Item(j, i).Value = "--"
                 Else
-                    Form1.dgSekv.Item(j, i).Value = CStr(0)
+                    Form1.dgSekv.Item(j, i).Value = "0"
 
                 End If
             Next

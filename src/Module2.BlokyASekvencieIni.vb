@@ -37,7 +37,7 @@ Partial Module Module2
         ElseIf CInt(Trim(Mid(Riadokini, 13, 3))) < 0 Then 'Called if negative number entered
             hlasitosť.value = CStr(CInt(Trim(Mid(Riadokini, 13, 3))))
         Else
-            hlasitosť.value = CStr(0)
+            hlasitosť.value = "0"
         End If
 
     End Sub
@@ -75,7 +75,7 @@ Partial Module Module2
         ElseIf CInt(Trim(Mid(Riadokini, 16, 3))) < 0 Then 'Called if negative number entered
             Hlasitosť.value = CStr(CInt(Trim(Mid(Riadokini, 16, 3))))
         Else
-            Hlasitosť.value = CStr(0)
+            Hlasitosť.value = "0"
         End If
     End Sub
 

@@ -1,4 +1,4 @@
-Module Module2
+Partial Module Module2
     Public Sub KontrolaAkcie(ByVal Rozvrh)
         ' An "AU" source allows only "stopa", and "stopa" needs an "AU" or empty source. The match
         ' ignores case.

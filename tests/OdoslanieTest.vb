@@ -16,7 +16,7 @@ Public Class OdoslanieTest
     End Sub
 
     ''' <summary>Nový rozvrh na záložke, upravený v programe: relé a audio výstupy, blok Bn, dni, povolenie, PAU.</summary>
-    Private Function Uprav(ByVal záložka As TabPage, ByVal dg As DataGridView) As String()()
+    Private Overloads Function Uprav(ByVal záložka As TabPage, ByVal dg As DataGridView) As String()()
         F.Tab.SelectedTab = záložka
         F.VytvoriťNovýToolStripMenuItem.PerformClick()
         Dim hodnoty = {New Object() {"07:30", "R2  (relé 2)", "zapni (min)", "05", True, "1-3-5--"},
