@@ -1,5 +1,3 @@
-Imports System.Net.NetworkInformation
-Imports System.Net.Sockets
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

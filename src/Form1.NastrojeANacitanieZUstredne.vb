@@ -1,8 +1,3 @@
-Imports System.Threading.Thread
-Imports System.IO.Ports
-Imports MonTime.Module2
-Imports MonTime.Module1
-
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

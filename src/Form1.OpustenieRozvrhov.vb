@@ -1,6 +1,3 @@
-Imports System
-Imports system.IO
-Imports system.Collections
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.IO.Ports
 Imports System.Net.Sockets
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

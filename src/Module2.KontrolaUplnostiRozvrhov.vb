@@ -1,7 +1,3 @@
-Imports System.Data.Sql
-Imports System.Drawing
-Imports Microsoft.Win32
-
 Partial Module Module2
 
 
