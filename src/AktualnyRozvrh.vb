@@ -18,16 +18,14 @@ Public Class AktualnyRozvrh
     ''' Raw item index; the Boolean flag returns "True" or "False".
     ''' </summary>
     Public Function getHodnotu(ByVal čindex As Integer) As String
-        Dim vysledok As String = Rozvrh.Item(čindex)
-        Return vysledok
+        Return Rozvrh.Item(čindex)
     End Function
 
     ''' <summary>
     ''' Counts items, not rows; divide by seven for rows.
     ''' </summary>
     Public Function getMax() As Integer
-        Dim vysledok As Integer = Rozvrh.Count
-        Return vysledok
+        Return Rozvrh.Count
     End Function
 
     Public Sub VynulujRozvrhvPamati()

@@ -27,13 +27,11 @@ Public Class BlokyASekvencie
     ''' Takes a raw item index, not a block number; Integer items come back as their string form.
     ''' </summary>
     Public Function GetBlok(ByVal blokIndex As Integer) As String
-        Dim vysledok As String = Bloky.Item(blokIndex)
-        Return vysledok
+        Return Bloky.Item(blokIndex)
     End Function
 
     Public Function GetSekvenciu(ByVal SekvIndex As Integer) As String
-        Dim vysledok As String = Sekvencie.Item(SekvIndex)
-        Return vysledok
+        Return Sekvencie.Item(SekvIndex)
     End Function
 
     Public Sub VynulujBlokyASekvVPam()
