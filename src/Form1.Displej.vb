@@ -27,8 +27,7 @@ Partial Public Class Form1
         ' here.
         Dim zapnuteObnovovanie = Timer1.Enabled
         Timer1.Enabled = False
-        Dim posz, navratova, nasleduje As Integer
-        posz = 1
+        Dim navratova, nasleduje As Integer
         Dim vysledok As String
         nasleduje = 0
         Dim navratovy As String = "0"

@@ -124,20 +124,20 @@ Partial Public Class Form1
 
         ' Declared as Object, so Rows, CurrentCell, Item and EndEdit are resolved by late binding
         ' at run time on whichever grid was chosen.
-        Dim aktuálnyFrom As Object
+        Dim aktuálnyDg As Object
         Select Case Tab.SelectedTab.Name
             Case "tpR1"
                 názovAktRozvrhu = "Rozvrh 1"
-                aktuálnyFrom = dgR1
+                aktuálnyDg = dgR1
             Case "tpR2"
                 názovAktRozvrhu = "Rozvrh 2"
-                aktuálnyFrom = dgR2
+                aktuálnyDg = dgR2
             Case "tpR3"
                 názovAktRozvrhu = "Rozvrh 3"
-                aktuálnyFrom = dgR3
+                aktuálnyDg = dgR3
             Case "tpR4"
                 názovAktRozvrhu = "Rozvrh 4"
-                aktuálnyFrom = dgR4
+                aktuálnyDg = dgR4
             Case Else
                 MsgBox("Nastala nečakaná chyba: bwOdoslať_DoWork")
                 Exit Sub
@@ -145,24 +145,24 @@ Partial Public Class Form1
 
         ' Returns before touching CurrentCell, because an empty grid has no current cell to end
         ' editing on or deselect.
-        If aktuálnyFrom.rows.count = 0 Then
+        If aktuálnyDg.rows.count = 0 Then
             MsgBox("Aktuálny rozvrh neobsahuje žiadne data a preto nebude odoslaný.", MsgBoxStyle.Information, "Rozvrh je prázdny.")
             Exit Sub
         End If
 
         tsProgressBar.Visible = True
         tsProgressBar.Maximum = 102
-        If aktuálnyFrom.CurrentCell.IsInEditMode Then
-            aktuálnyFrom.EndEdit()
+        If aktuálnyDg.CurrentCell.IsInEditMode Then
+            aktuálnyDg.EndEdit()
         End If
-        aktuálnyFrom.currentcell.selected = False
+        aktuálnyDg.currentcell.selected = False
         Dim Styl As New DataGridViewCellStyle
         Styl.ForeColor = Color.Black
         Styl.BackColor = Color.White
         ' Clears the markings in all 7 columns of every row of the chosen schedule.
-        For j = 0 To aktuálnyFrom.rows.count - 1
+        For j = 0 To aktuálnyDg.rows.count - 1
             For i = 0 To 6
-                aktuálnyFrom.item(i, j).tag = "" : aktuálnyFrom.item(i, j).style = Styl
+                aktuálnyDg.item(i, j).tag = "" : aktuálnyDg.item(i, j).style = Styl
             Next
         Next
 
@@ -185,7 +185,7 @@ Partial Public Class Form1
         ' Bit 1 marks schedule errors, on the same scale as the blocks-and-sequences handler, so
         ' these case values match its messages.
         Dim JeVChybe As Integer = 0
-        If KontrolaRozvrhu(aktuálnyFrom) Then
+        If KontrolaRozvrhu(aktuálnyDg) Then
             JeVChybe = JeVChybe + 1
         End If
 
@@ -193,8 +193,8 @@ Partial Public Class Form1
             Case 0
                 ' Copies each row's 7 column values in row order, and only after validation
                 ' passed.
-                For i = 0 To aktuálnyFrom.Rows.Count - 1
-                    PrvýRozvrh.vytvoriťRiadok(aktuálnyFrom.Item(0, i).Value, aktuálnyFrom.Item(1, i).Value, aktuálnyFrom.Item(2, i).Value, aktuálnyFrom.Item(3, i).Value, aktuálnyFrom.Item(4, i).Value, aktuálnyFrom.Item(5, i).Value, aktuálnyFrom.Item(6, i).Value)
+                For i = 0 To aktuálnyDg.Rows.Count - 1
+                    PrvýRozvrh.vytvoriťRiadok(aktuálnyDg.Item(0, i).Value, aktuálnyDg.Item(1, i).Value, aktuálnyDg.Item(2, i).Value, aktuálnyDg.Item(3, i).Value, aktuálnyDg.Item(4, i).Value, aktuálnyDg.Item(5, i).Value, aktuálnyDg.Item(6, i).Value)
                 Next
 
                 Label64.Text = "Dodatočné zmeny prevedené v rozvrhoch, blokoch a sekvenciách už nebudú odoslané!"
@@ -256,7 +256,7 @@ Partial Public Class Form1
         End Select
 
         ' Runs after every outcome, whether sending started or errors were found.
-        PovolenieTlačidielNástrojovRozvrhu(aktuálnyFrom)
+        PovolenieTlačidielNástrojovRozvrhu(aktuálnyDg)
     End Sub
 
 End Class

@@ -14,13 +14,11 @@ Partial Public Class Form1
         Dim sp As Integer
         Dim riadok As Integer
         Dim stĺpec1 As DataGridViewCellStyle
-        Dim eebus(1) As Byte
         Dim kontrolaUloženia As Integer
-        Dim kúpy As Integer
-        Dim eebusU(16) As Byte
+        Dim chybnéRozvrhy As Integer
 
         kontrolaUloženia = 0
-        kúpy = 0
+        chybnéRozvrhy = 0
 
         ' An empty schedule stops the send before any edit is committed or any cell is restyled.
         If dgR1.Rows.Count = 0 Or _
@@ -78,23 +76,6 @@ Partial Public Class Form1
         'Zobrazenie progress baru
         tsProgressBar.Visible = True
         tsProgressBar.Maximum = 102
-
-        eebusU(0) = 223
-        eebusU(1) = 222
-        eebusU(2) = 221
-        eebusU(3) = 220
-        eebusU(4) = 219
-        eebusU(5) = 218
-        eebusU(6) = 217
-        eebusU(7) = 216
-        eebusU(8) = 215
-        eebusU(9) = 214
-        eebusU(10) = 213
-        eebusU(11) = 212
-        eebusU(12) = 211
-        eebusU(13) = 210
-        eebusU(14) = 209
-        eebusU(15) = 208
 
         Tstatus1.Text = "Prebieha ukladanie rozvrhov."
 
@@ -159,23 +140,23 @@ Partial Public Class Form1
         If Module2.KontrolaRozvrhu(dgR1) Then
             ' The schedule checks must run before the block and sequence checks. This branch
             ' assigns 1 rather than adding, so running it after them would overwrite their +2 or
-            ' +4. kúpy can use = here only because it is still 0.
+            ' +4. chybnéRozvrhy can use = here only because it is still 0.
             kontrolaUloženia = 1
-            ' kúpy is a bit mask of the schedules with errors: schedule 1 adds 1, 2 adds 2, 3 adds
-            ' 4 and 4 adds 8. For example, errors in schedules 2 and 4 give 10.
-            kúpy = 1
+            ' chybnéRozvrhy is a bit mask of the schedules with errors: schedule 1 adds 1, 2 adds 2,
+            ' 3 adds 4 and 4 adds 8. For example, errors in schedules 2 and 4 give 10.
+            chybnéRozvrhy = 1
         End If
         If Module2.KontrolaRozvrhu(dgR2) Then
             kontrolaUloženia = 1
-            kúpy += 2
+            chybnéRozvrhy += 2
         End If
         If Module2.KontrolaRozvrhu(dgR3) Then
             kontrolaUloženia = 1
-            kúpy += 4
+            chybnéRozvrhy += 4
         End If
         If Module2.KontrolaRozvrhu(dgR4) Then
             kontrolaUloženia = 1
-            kúpy += 8
+            chybnéRozvrhy += 8
         End If
         If TypÚstredne = "D201" Then
             If Module2.KontrolaBlokov() Then
@@ -258,10 +239,10 @@ Partial Public Class Form1
                 bwOdoslať.RunWorkerAsync("Všetky")
 
             Case 1
-                ' kúpy is between 1 and 15 in every case that reaches this kind of Select, because
+                ' chybnéRozvrhy is between 1 and 15 in every case that reaches this kind of Select, because
                 ' kontrolaUloženia has bit 1 only when at least one schedule failed. Cases 2, 4
-                ' and 6 never read kúpy.
-                Select Case kúpy
+                ' and 6 never read chybnéRozvrhy.
+                Select Case chybnéRozvrhy
                     Case 1
                         Label64.Text = "V rozvrhu 1 sa nachádzajú chyby."
                     Case 2
@@ -310,7 +291,7 @@ Partial Public Class Form1
                 Tstatus1.Text = "Odoslanie neúspešné."
             Case 3
                 Label64.Text = "V nastaveniach blokov a v"
-                Select Case kúpy
+                Select Case chybnéRozvrhy
                     Case 1
                         Label64.Text &= " rozvrhu 1 sa nachádzajú chyby."
                     Case 2
@@ -357,7 +338,7 @@ Partial Public Class Form1
                 Tstatus1.Text = "Odoslanie neúspešné."
             Case 5
                 Label64.Text = "V nastaveniach sekvencií a v"
-                Select Case kúpy
+                Select Case chybnéRozvrhy
                     Case 1
                         Label64.Text &= " rozvrhu 1 sa nachádzajú chyby."
                     Case 2
@@ -404,7 +385,7 @@ Partial Public Class Form1
                 Tstatus1.Text = "Odoslanie neúspešné."
             Case 7
                 Label64.Text = "V nastaveniach blokov, sekvencií a v"
-                Select Case kúpy
+                Select Case chybnéRozvrhy
                     Case 1
                         Label64.Text &= " rozvrhu 1 sa nachádzajú chyby."
                     Case 2

@@ -57,46 +57,46 @@ Partial Public Class Form1
 
         ' All cells get this one black-on-white style and an empty Tag, so nothing left from an
         ' earlier run remains before the checks run again.
-        Dim kšt As New DataGridViewCellStyle
-        kšt.ForeColor = Color.Black
-        kšt.BackColor = Color.White
+        Dim normálnyStyl As New DataGridViewCellStyle
+        normálnyStyl.ForeColor = Color.Black
+        normálnyStyl.BackColor = Color.White
 
         For i As Integer = 0 To dgR1.Rows.Count - 1
             For a As Integer = 0 To 6
                 dgR1(a, i).Tag = ""
-                dgR1(a, i).Style = kšt
+                dgR1(a, i).Style = normálnyStyl
             Next
         Next
         For i As Integer = 0 To dgR2.Rows.Count - 1
             For a As Integer = 0 To 6
                 dgR2(a, i).Tag = ""
-                dgR2(a, i).Style = kšt
+                dgR2(a, i).Style = normálnyStyl
             Next
         Next
         For i As Integer = 0 To dgR3.Rows.Count - 1
             For a As Integer = 0 To 6
                 dgR3(a, i).Tag = ""
-                dgR3(a, i).Style = kšt
+                dgR3(a, i).Style = normálnyStyl
             Next
         Next
         For i As Integer = 0 To dgR4.Rows.Count - 1
             For a As Integer = 0 To 6
                 dgR4(a, i).Tag = ""
-                dgR4(a, i).Style = kšt
+                dgR4(a, i).Style = normálnyStyl
             Next
         Next
         ' Assumes the block grid has at least 9 rows and 5 columns.
         For i As Integer = 0 To 8
             For a As Integer = 0 To 4
                 dgBloky(a, i).Tag = ""
-                dgBloky(a, i).Style = kšt
+                dgBloky(a, i).Style = normálnyStyl
             Next
         Next
         ' Assumes the sequence grid has at least 4 rows and 4 columns.
         For i As Integer = 0 To 3
             For a As Integer = 0 To 3
                 dgSekv(a, i).Tag = ""
-                dgSekv(a, i).Style = kšt
+                dgSekv(a, i).Style = normálnyStyl
             Next
         Next
 

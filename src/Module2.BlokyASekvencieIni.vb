@@ -28,7 +28,6 @@ Partial Module Module2
             záver.value = "--"
         End If
 
-        Dim Zing As Integer = 0 'Hlasitosť
         ' Volume is always shown as zero or negative. A file value of 5 and one of -5 both display
         ' as "-5".
         If CInt(Trim(Mid(Riadokini, 13, 3))) > 0 Then
@@ -68,7 +67,6 @@ Partial Module Module2
             Posun.value = "+F (pokračuj)"
         End If
 
-        Dim Zing As Integer = 0 'Hlasitosť
         If CInt(Trim(Mid(Riadokini, 16, 3))) > 0 Then
             Hlasitosť.value = CStr(0 - CInt(Trim(Mid(Riadokini, 16, 3))))
         ElseIf CInt(Trim(Mid(Riadokini, 16, 3))) < 0 Then 'Called if negative number entered

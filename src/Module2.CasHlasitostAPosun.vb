@@ -64,9 +64,9 @@ Partial Module Module2
     ''' </summary>
     Public Sub KontrolaČasu(Rozvrh As Object, predvoľba As String)
 
-        Dim XX As Boolean
-        Dim YY As Integer
-        Dim ZZ As Integer
+        Dim správnyČas As Boolean
+        Dim hodina As Integer
+        Dim minúta As Integer
 
         Dim j(5) As String
         Dim d As Integer
@@ -86,124 +86,124 @@ Partial Module Module2
 
         '("If Numeric AND Numeric AND : AND Numeric AND Numeric")
         If IsNumeric(j(0)) And IsNumeric(j(1)) And j(2) = ":" And IsNumeric(j(3)) And IsNumeric(j(4)) Then
-            XX = True
+            správnyČas = True
         Else
-            XX = False
+            správnyČas = False
         End If
 
         ' Every pattern tests j, which holds the typed text, not the rewritten cell.
-        If XX = False Then
+        If správnyČas = False Then
 
             'Doplnenie Nieco00:00
             If IsNumeric(j(0)) And j(1) = "" And j(2) = "" And j(3) = "" And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = "0" + j(0) + ":00"
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie (medzera)Nieco00:00
             If j(0) = " " And IsNumeric(j(1)) And j(2) = "" And j(3) = "" And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = "0" + j(1) + ":00"
-                XX = True
+                správnyČas = True
             End If
 
             'Riešia chybu v hesle sa nachadza : namiesto správnej
             If IsNumeric(j(0)) And j(1) = ":" And IsNumeric(j(2)) And IsNumeric(j(3)) And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = "0" + j(0) + j(1) + j(2) + j(3)
-                XX = True
+                správnyČas = True
             End If
 
             If j(0) = " " And IsNumeric(j(1)) And j(2) = ":" And IsNumeric(j(3)) And IsNumeric(j(4)) Then
                 Rozvrh.CurrentCell.Value = "0" + j(1) + j(2) + j(3) + j(4)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie 0Nieco:00 a :00
             If IsNumeric(j(0)) And j(1) = ":" And IsNumeric(j(2)) And j(3) = "" And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = "0" + j(0) + j(1) + "0" + j(2)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie (medzera)0Nieco:00
             If j(0) = " " And IsNumeric(j(1)) And j(2) = ":" And IsNumeric(j(3)) And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = "0" + j(1) + j(2) + "0" + j(3)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie NiecoNieco00:00
             If IsNumeric(j(0)) And IsNumeric(j(1)) And j(2) = "" And j(3) = "" And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = j(0) + j(1) + ":00"
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie (medzera)Nieco00:00
             If j(0) = " " And IsNumeric(j(1)) And IsNumeric(j(2)) And j(3) = "" And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = j(1) + j(2) + ":00"
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie NiecoNieco:Nieco00
             If IsNumeric(j(0)) And IsNumeric(j(1)) And j(2) = ":" And IsNumeric(j(3)) And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = j(0) + j(1) + j(2) + "0" + j(3)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie (medzera)NiecoNieco:Nieco0Nieco
             If j(0) = " " And IsNumeric(j(1)) And IsNumeric(j(2)) And j(3) = ":" And IsNumeric(j(4)) Then
                 Rozvrh.CurrentCell.Value = j(1) + j(2) + j(3) + "0" + j(4)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie 0Nieco medzera NiecoNieco
             If IsNumeric(j(0)) And j(1) = " " And IsNumeric(j(2)) And IsNumeric(j(3)) And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = "0" + j(0) + ":" + j(2) + j(3)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie (medzera)0Nieco medzera NiecoNieco
             If j(0) = " " And IsNumeric(j(1)) And j(2) = " " And IsNumeric(j(3)) And IsNumeric(j(4)) Then
                 Rozvrh.CurrentCell.Value = "0" + j(1) + ":" + j(3) + j(4)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie 0Nieco medzera0Nieco
             If IsNumeric(j(0)) And j(1) = " " And IsNumeric(j(2)) And j(3) = "" And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = "0" + j(0) + ":0" + j(2)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie 0Nieco medzera0Nieco
             If j(0) = " " And IsNumeric(j(1)) And j(2) = " " And IsNumeric(j(3)) And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = "0" + j(1) + ":0" + j(3)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie NiecoNieco medzera0Nieco
             If IsNumeric(j(0)) And IsNumeric(j(1)) And j(2) = " " And IsNumeric(j(3)) And j(4) = "" Then
                 Rozvrh.CurrentCell.Value = j(0) + j(1) + ":0" + j(3)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie (medzera)NiecoNieco medzera0Nieco
             If j(0) = " " And IsNumeric(j(1)) And IsNumeric(j(2)) And j(3) = " " And IsNumeric(j(4)) Then
                 Rozvrh.CurrentCell.Value = j(1) + j(2) + ":0" + j(4)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie NiecoNieco medzera NiecoNieco
             If IsNumeric(j(0)) And IsNumeric(j(1)) And j(2) = " " And IsNumeric(j(3)) And IsNumeric(j(4)) Then
                 Rozvrh.CurrentCell.Value = j(0) + j(1) + ":" + j(3) + j(4)
-                XX = True
+                správnyČas = True
             End If
 
             'Doplnenie NiecoNiecoNiecoNieco
             If IsNumeric(j(0)) And IsNumeric(j(1)) And IsNumeric(j(2)) And IsNumeric(j(3)) Then
                 ' Four digits become HH:MM. A fifth character is not checked and is dropped.
                 Rozvrh.CurrentCell.Value = j(0) + j(1) + ":" + j(2) + j(3)
-                XX = True
+                správnyČas = True
             End If
         End If
 
-        If XX = False Then
+        If správnyČas = False Then
             MsgBox("Bunka musí obsahovať čas vo formáte --:--")
             Rozvrh.CurrentCell.Value = "00:00"
             Rozvrh.Item(1, Rozvrh.CurrentCell.RowIndex).Selected = True
@@ -217,10 +217,10 @@ Partial Module Module2
             Next
 
             ' The two digit strings are joined first and then converted, e.g. "0" + "7" gives 7.
-            YY = j(0) + j(1)
-            ZZ = j(3) + j(4)
+            hodina = j(0) + j(1)
+            minúta = j(3) + j(4)
 
-            If YY > 23 Or ZZ > 59 Then
+            If hodina > 23 Or minúta > 59 Then
                 MsgBox("Max 23:59", 0)
                 Rozvrh.CurrentCell.Value = "00:00"
                 Rozvrh.Item(1, Rozvrh.CurrentCell.RowIndex).Selected = True

@@ -42,7 +42,7 @@ Partial Module Module2
 
         Form1.Tstatus1.Text = "Dáta úspešne načítané z ústredne."
 
-        Dim obj, com4, menu, ecko
+        Dim obj, položkaKontextMenu, menu, položka
 
         For Each obj In Form1.Controls
             If obj.GetType.Name = "Button" Or obj.GetType.Name = "ToolStripMenuItem" Then
@@ -57,15 +57,15 @@ Partial Module Module2
         Next
 
         For Each menu In Form1.MenuStrip1.Items
-            For Each ecko In menu.DropDownItems
-                If ecko.GetType.Name = "ToolStripMenuItem" Then
-                    ecko.enabled = True
+            For Each položka In menu.DropDownItems
+                If položka.GetType.Name = "ToolStripMenuItem" Then
+                    položka.enabled = True
                 End If
             Next
         Next
 
-        For Each com4 In Form1.ContextMenuStrip1.Items
-            com4.enabled = True
+        For Each položkaKontextMenu In Form1.ContextMenuStrip1.Items
+            položkaKontextMenu.enabled = True
         Next
     End Sub
 

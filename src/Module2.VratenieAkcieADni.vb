@@ -54,10 +54,10 @@ Partial Module Module2
     End Function
 
     Function Vráťdni(ByVal Rozvrh As Object, ByVal čNajčRiadku As Integer)
-        Dim weekdays As Object = Rozvrh.item(0, čNajčRiadku).value
+        Dim predvoľba As Object = Rozvrh.item(0, čNajčRiadku).value
 
         ' Rows marked PX1 or PX2 get every day cleared, whatever column 6 holds.
-        If weekdays = "PX1" OrElse weekdays = "PX2" Then
+        If predvoľba = "PX1" OrElse predvoľba = "PX2" Then
             Vráťdni = "0000000"
         Else
             ' Only "-" is rewritten, so "11111--" becomes "1111100".
