@@ -239,9 +239,9 @@ Partial Public Class Form1
                 bwOdoslať.RunWorkerAsync("Všetky")
 
             Case 1
-                ' chybnéRozvrhy is between 1 and 15 in every case that reaches this kind of Select, because
-                ' kontrolaUloženia has bit 1 only when at least one schedule failed. Cases 2, 4
-                ' and 6 never read chybnéRozvrhy.
+                ' chybnéRozvrhy is between 1 and 15 in every case that reaches this kind of Select,
+                ' because kontrolaUloženia has bit 1 only when at least one schedule failed. Cases
+                ' 2, 4 and 6 never read chybnéRozvrhy.
                 Select Case chybnéRozvrhy
                     Case 1
                         Label64.Text = "V rozvrhu 1 sa nachádzajú chyby."
