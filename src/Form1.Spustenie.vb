@@ -71,10 +71,10 @@ Partial Public Class Form1
 
         ' The settings file is looked up in the current working directory, not the executable's
         ' folder. If it is missing or unreadable, the Catch keeps the defaults set above.
-        Directory = CurDir() + "/set.txt"
+        CestaNastavení = CurDir() + "/set.txt"
         Try
 
-            FileOpen(2, Directory, OpenMode.Input)
+            FileOpen(2, CestaNastavení, OpenMode.Input)
             JedenRiadok = LineInput(2)
             FileClose(2)
 

@@ -22,7 +22,7 @@ Partial Public Class Form1
         Mid(k, 33) = TypÚstredne : Mid(k, 10) = Ip : Mid(k, 37) = port : Mid(k, 7) = SpojenieLAN
         Try
             ' Output mode replaces any existing file contents.
-            FileOpen(3, Directory, OpenMode.Output)
+            FileOpen(3, CestaNastavení, OpenMode.Output)
             PrintLine(3, k) : FileClose(3)
         Catch ex As Exception : FileClose(3) : End Try
         ' Runs only after the settings file has been written, so the new instance can read the

@@ -1,7 +1,7 @@
 Module Module1
 Public kurzor As Integer
     Public prváIteráciaTestu As Boolean = True
-    Public Directory As String
+    Public CestaNastavení As String
     Public stupeňrýchlosti As Integer
     Public rýchlosti As Long() = New Long() {0, 1200, 2400, 4800, 9600, 19200, 38400, 57600, 115200}
 
